@@ -29,6 +29,7 @@ Public Class frmMain
         keyPCIList = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Enum\PCI", False)
         intCount = 0
         For Each strPCI In keyPCIList.GetSubKeyNames()
+            strPCI = strPCI.ToUpper() ' Mono gives key names in lower case; the list's IDs are upper case.
             keyDevices = Microsoft.win32.registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Enum\PCI\" & strPCI, False)
             ' Arrays are indexed per PCI subkey, so every instance under one subkey shares one
             ' vendor and device ID.
@@ -102,6 +103,7 @@ Public Class frmMain
 
         txtbxVendor.Text = ""
         txtbxDevice.Text = ""
+        txtbxDesc.Text = ""
 
         ' Text not in the table, such as "Select a Device", leaves the ID fields blank.
         If htDevices.ContainsKey(cbxDevices.Text) = False Then
@@ -127,9 +129,10 @@ Public Class frmMain
 
     Sub get_device(ByVal iCount As Integer)
         Dim intDevCount As Integer
-        ' Scans from the vendor row to the end of the list. Every matching DEV row appends a line,
+        ' Scans from the vendor row to the next vendor row. Every matching DEV row appends a line,
         ' and the last match sets strDeviceDesc.
         For intDevCount = iCount To arrMasterList.Length - 1
+            If intDevCount > iCount AndAlso arrMasterList(intDevCount)(0) = "VEN" Then Exit For
             If arrMasterList(intDevCount)(0) = "DEV" Then
                 If arrMasterList(intDevCount)(1) = txtbxDevice.Text Then
                     txtbxDesc.Text() = txtbxDesc.Text & "Device: " & arrMasterList(intDevCount)(2) & vbCrLf
