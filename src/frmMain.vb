@@ -50,7 +50,7 @@ Public Class frmMain
                 If htDevices.ContainsKey(keyPCI.GetValue("DeviceDesc")) = False Then
                     htDevices(keyPCI.GetValue("DeviceDesc")) = intCount
                 End If
-                keyDevices.Close()
+                keyPCI.Close()
             Next
             keyDevices.Close()
             intCount = intCount + 1
