@@ -18,7 +18,7 @@ Public Class frmMain
     Public Shared arrMasterList()() As String
     Public Shared bUseList As Boolean
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim keyPCIList As Microsoft.Win32.RegistryKey
         Dim keyDevices, keyPCI As Microsoft.Win32.RegistryKey
         Dim strPCI, strDevice As String
@@ -141,7 +141,7 @@ Public Class frmMain
             End If
         Next
     End Sub
-    Private Sub btnLaunch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVendorLookup.Click
+    Private Sub btnVendorLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVendorLookup.Click
         System.Diagnostics.Process.Start("http://www.pcidatabase.com/search.php?vendor_search_str=" & txtbxVendor.Text & "&vendor_search=Search")
     End Sub
 

@@ -3,7 +3,7 @@
 Public Class FrmMainTests
     Private Const Intel As String = "Intel(R) 82371SB PCI Bus Master IDE Controller"
 
-    ' Shows a new form from the given working folder, which Form1_Load and Load_Device_List read from.
+    ' Shows a new form from the given working folder, which frmMain_Load and Load_Device_List read from.
     Private Shared Function ShowForm(folder As String) As frmMain
         Environment.CurrentDirectory = folder
         Dim form As New frmMain()
