@@ -24,7 +24,7 @@ Partial Public Class frmMain
     Friend WithEvents txtbxVendor As System.Windows.Forms.TextBox
     Friend WithEvents txtbxDevice As System.Windows.Forms.TextBox
     Friend WithEvents txtbxDesc As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblDesc As System.Windows.Forms.Label
     Friend WithEvents btnVendorLookup As System.Windows.Forms.Button
     Friend WithEvents btnSearch As System.Windows.Forms.Button
     Friend WithEvents btnDriverGuide As System.Windows.Forms.Button
@@ -37,7 +37,7 @@ Partial Public Class frmMain
         Me.lblVendor = New System.Windows.Forms.Label
         Me.lblDevice = New System.Windows.Forms.Label
         Me.txtbxDesc = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblDesc = New System.Windows.Forms.Label
         Me.btnSearch = New System.Windows.Forms.Button
         Me.btnDriverGuide = New System.Windows.Forms.Button
         Me.SuspendLayout()
@@ -107,13 +107,13 @@ Partial Public Class frmMain
         Me.txtbxDesc.TabIndex = 7
         Me.txtbxDesc.Text = ""
         '
-        'Label1
+        'lblDesc
         '
-        Me.Label1.Location = New System.Drawing.Point(64, 120)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(72, 16)
-        Me.Label1.TabIndex = 8
-        Me.Label1.Text = "Device Desc:"
+        Me.lblDesc.Location = New System.Drawing.Point(64, 120)
+        Me.lblDesc.Name = "lblDesc"
+        Me.lblDesc.Size = New System.Drawing.Size(72, 16)
+        Me.lblDesc.TabIndex = 8
+        Me.lblDesc.Text = "Device Desc:"
         '
         'btnSearch
         '
@@ -137,7 +137,7 @@ Partial Public Class frmMain
         Me.ClientSize = New System.Drawing.Size(576, 245)
         Me.Controls.Add(Me.btnDriverGuide)
         Me.Controls.Add(Me.btnSearch)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblDesc)
         Me.Controls.Add(Me.txtbxDesc)
         Me.Controls.Add(Me.lblDevice)
         Me.Controls.Add(Me.lblVendor)
