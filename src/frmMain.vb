@@ -30,7 +30,7 @@ Public Class frmMain
         intCount = 0
         For Each strPCI In keyPCIList.GetSubKeyNames()
             strPCI = strPCI.ToUpper() ' Mono gives key names in lower case; the list's IDs are upper case.
-            keyDevices = Microsoft.win32.registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Enum\PCI\" & strPCI, False)
+            keyDevices = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Enum\PCI\" & strPCI, False)
             ' Arrays are indexed per PCI subkey, so every instance under one subkey shares one
             ' vendor and device ID.
             ReDim Preserve arrVendor(intCount)
@@ -106,10 +106,9 @@ Public Class frmMain
         txtbxDesc.Text = ""
 
         ' Text not in the table, such as "Select a Device", leaves the ID fields blank.
-        If htDevices.ContainsKey(cbxDevices.Text) = False Then
-        Else
-            txtbxVendor.Text() = arrVendor(htDevices.Item(cbxDevices.Text))
-            txtbxDevice.Text() = arrDevice(htDevices.Item(cbxDevices.Text))
+        If htDevices.ContainsKey(cbxDevices.Text) Then
+            txtbxVendor.Text = arrVendor(htDevices.Item(cbxDevices.Text))
+            txtbxDevice.Text = arrDevice(htDevices.Item(cbxDevices.Text))
 
             ' arrMasterList is Nothing when no list file was found.
             If bUseList Then
@@ -117,7 +116,7 @@ Public Class frmMain
                     ' VEN and DEV rows need at least three fields: tag, ID, and name.
                     If arrMasterList(intDevNum)(0) = "VEN" Then
                         If arrMasterList(intDevNum)(1) = txtbxVendor.Text Then
-                            txtbxDesc.Text() = "Vendor: " & arrMasterList(intDevNum)(2) & vbCrLf
+                            txtbxDesc.Text = "Vendor: " & arrMasterList(intDevNum)(2) & vbCrLf
                             strVendorDesc = arrMasterList(intDevNum)(2)
                             get_device(intDevNum)
                         End If
@@ -135,7 +134,7 @@ Public Class frmMain
             If intDevCount > iCount AndAlso arrMasterList(intDevCount)(0) = "VEN" Then Exit For
             If arrMasterList(intDevCount)(0) = "DEV" Then
                 If arrMasterList(intDevCount)(1) = txtbxDevice.Text Then
-                    txtbxDesc.Text() = txtbxDesc.Text & "Device: " & arrMasterList(intDevCount)(2) & vbCrLf
+                    txtbxDesc.Text = txtbxDesc.Text & "Device: " & arrMasterList(intDevCount)(2) & vbCrLf
                     strDeviceDesc = arrMasterList(intDevCount)(2)
                 End If
             End If
